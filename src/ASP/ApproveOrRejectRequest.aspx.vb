@@ -11,100 +11,11 @@ Imports System.Globalization
 Namespace ASP
 Public Class insurance_approveorrejectrequest_aspx
     Inherits NS_DischargeRequest
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
     Private Shared __fileDependencies As Object
-
-    Protected WithEvents ScriptManager1 As ScriptManager
-    Protected WithEvents hdnExtentStatus As HtmlInputHidden
-    Protected WithEvents hidApprovalEdit As HtmlInputHidden
-    Protected WithEvents divLbl_pId As HtmlGenericControl
-    Protected WithEvents divLbl_InsComp As HtmlGenericControl
-    Protected WithEvents divLbl_PolicyName As HtmlGenericControl
-    Protected WithEvents divLbl_PolicyNo As HtmlGenericControl
-    Protected WithEvents divLbl_reqDate As HtmlGenericControl
-    Protected WithEvents divLbl_DoctorName As HtmlGenericControl
-    Protected WithEvents txt_comments As HtmlGenericControl
-    Protected WithEvents divLbl_PatientName As HtmlGenericControl
-    Protected WithEvents divLbl_TpaName As HtmlGenericControl
-    Protected WithEvents divLbl_PolicyType As HtmlGenericControl
-    Protected WithEvents divLbl_ReqAmnt As HtmlGenericControl
-    Protected WithEvents divLbl_NoOfDays As HtmlGenericControl
-    Protected WithEvents div_BedNo As HtmlGenericControl
-    Protected WithEvents txtReason As HtmlGenericControl
-    Protected WithEvents div_attach1 As HtmlGenericControl
-    Protected WithEvents ImgClaim As HtmlImage
-    Protected WithEvents Div6 As HtmlGenericControl
-    Protected WithEvents _a_claim As HtmlAnchor
-    Protected WithEvents _a_file As HtmlAnchor
-    Protected WithEvents gridclaimfile_list As GridView
-    Protected WithEvents btnreload_cl As HtmlInputButton
-    Protected WithEvents btngrdreload_cl As HtmlInputButton
-    Protected WithEvents btngrdreload_rmcl As HtmlInputButton
-    Protected WithEvents btnreload_opstatus As HtmlInputButton
-    Protected WithEvents grdfilelist As GridView
-    Protected WithEvents btnreload As HtmlInputButton
-    Protected WithEvents btngrdreload As HtmlInputButton
-    Protected WithEvents Button1 As HtmlInputButton
-    Protected WithEvents Div1 As HtmlGenericControl
-    Protected WithEvents op_Status As HtmlSelect
-    Protected WithEvents Div2 As HtmlGenericControl
-    Protected WithEvents Div5 As HtmlGenericControl
-    Protected WithEvents txtApprovalCode As HtmlInputText
-    Protected WithEvents Div7 As HtmlGenericControl
-    Protected WithEvents Div8 As HtmlGenericControl
-    Protected WithEvents txtAppDate As HtmlInputText
-    Protected WithEvents divLbl As HtmlGenericControl
-    Protected WithEvents Div9 As HtmlGenericControl
-    Protected WithEvents txt_queryasked As HtmlTextArea
-    Protected WithEvents Div10 As HtmlGenericControl
-    Protected WithEvents Div11 As HtmlGenericControl
-    Protected WithEvents qryAskTo As HtmlSelect
-    Protected WithEvents divlbl_Discharge As HtmlGenericControl
-    Protected WithEvents txtApprAmnt As HtmlInputText
-    Protected WithEvents lbl_DischargeReason As HtmlGenericControl
-    Protected WithEvents hidSelectedDate As HtmlInputHidden
-    Protected WithEvents div3 As HtmlGenericControl
-    Protected WithEvents txtRemarks As HtmlTextArea
-    Protected WithEvents Div4 As HtmlGenericControl
-    Protected WithEvents div_attch As HtmlGenericControl
-    Protected WithEvents txt_apprfileupload As FileUpload
-    Protected WithEvents btn_upload As Button
-    Protected WithEvents ImageFile As HtmlImage
-    Protected WithEvents div_apprfileupload As HtmlGenericControl
-    Protected WithEvents lbltypeNames As Label
-    Protected WithEvents Div12 As HtmlGenericControl
-    Protected WithEvents txt_queryreplied As HtmlTextArea
-    Protected WithEvents txtChangeEvent As HtmlInputHidden
-    Protected WithEvents btnSave As HtmlInputButton
-    Protected WithEvents btSave As Button
-    Protected WithEvents btnQueries As HtmlInputButton
-    Protected WithEvents hdnPreReqStatus As HtmlInputHidden
-    Protected WithEvents hdnDoCode As HtmlInputHidden
-    Protected WithEvents hdnPtNo As HtmlInputHidden
-    Protected WithEvents hidFolderName As HtmlInputHidden
-    Protected WithEvents hdnpatyp As HtmlInputHidden
-    Protected WithEvents hdn_vsc_slno As HtmlInputHidden
-    Protected WithEvents hdn_pattype As HtmlInputHidden
-    Protected WithEvents hdn_patientno As HtmlInputHidden
-    Protected WithEvents hdnSlno As HtmlInputHidden
-    Protected WithEvents hdnQueryAttachFile As HtmlInputHidden
-    Protected WithEvents hdnClaimFile As HtmlInputHidden
-    Protected WithEvents hdnCheckFileUploaded1 As HtmlInputHidden
-    Protected WithEvents hdnCheckFileUploaded2 As HtmlInputHidden
-    Protected WithEvents Hidden1 As HtmlInputHidden
-    Protected WithEvents hidphyslno As HtmlInputHidden
-    Protected WithEvents hdnlblC As HtmlInputHidden
-    Protected WithEvents hdn_opstatus As HtmlInputHidden
-    Protected WithEvents lblFile As HtmlInputHidden
-    Protected WithEvents lblClaim As HtmlInputHidden
-    Protected WithEvents hdnFIleTypes As HtmlInputHidden
-    Protected WithEvents hidipval As HtmlInputHidden
-    Protected WithEvents hidDecimal As HtmlInputHidden
-    Protected WithEvents divDetails As HtmlGenericControl
-    Protected WithEvents UpdatePanel1 As UpdatePanel
-    Protected WithEvents DischargeRequest As HtmlForm
 
     <DebuggerNonUserCode()>
     Public Sub New()
@@ -1763,13 +1674,13 @@ Public Class insurance_approveorrejectrequest_aspx
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control2(ByVal __ctrl As Control)
         Dim parser As IParserAccessor = __ctrl
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 363, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 187, True))
         Dim claimAnchor As HtmlAnchor = __BuildControl_a_claim()
         parser.AddParsedSubObject(claimAnchor)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
         Dim fileAnchor As HtmlAnchor = __BuildControl_a_file()
         parser.AddParsedSubObject(fileAnchor)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(363, 293, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(187, 153, True))
         Dim claimFileGrid As GridView = __BuildControlgridclaimfile_list()
         parser.AddParsedSubObject(claimFileGrid)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
@@ -1784,7 +1695,7 @@ Public Class insurance_approveorrejectrequest_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
         Dim reloadOpStatusButton As HtmlInputButton = __BuildControlbtnreload_opstatus()
         parser.AddParsedSubObject(reloadOpStatusButton)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(656, 374, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(340, 116, True))
         Dim fileGrid As GridView = __BuildControlgrdfilelist()
         parser.AddParsedSubObject(fileGrid)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
@@ -1934,7 +1845,7 @@ Public Class insurance_approveorrejectrequest_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
         Dim decimalHidden As HtmlInputHidden = __BuildControlhidDecimal()
         parser.AddParsedSubObject(decimalHidden)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1030, 756, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(456, 200, True))
         Dim detailsDiv As HtmlGenericControl = __BuildControldivDetails()
         parser.AddParsedSubObject(detailsDiv)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & "                "))
@@ -1981,7 +1892,7 @@ Public Class insurance_approveorrejectrequest_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
         Dim scriptManager As ScriptManager = __BuildControlScriptManager1()
         parser.AddParsedSubObject(scriptManager)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1786, 528, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(656, 313, True))
         Dim extentStatusHidden As HtmlInputHidden = __BuildControlhdnExtentStatus()
         parser.AddParsedSubObject(extentStatusHidden)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
@@ -2035,7 +1946,7 @@ Public Class insurance_approveorrejectrequest_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
         Dim div6Ctrl As HtmlGenericControl = __BuildControlDiv6()
         parser.AddParsedSubObject(div6Ctrl)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2314, 310, True))
+        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(969, 113, True))
         Dim updatePanel As UpdatePanel = __BuildControlUpdatePanel1()
         parser.AddParsedSubObject(updatePanel)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        </div>" & vbCrLf & "        <!--SummaryDiv""-->" & vbCrLf & vbCrLf & vbCrLf & "        <div id=""div_userMsg"" style=""display: none"">" & vbCrLf & "            <div class=""Clear"">" & vbCrLf & "            </div>" & vbCrLf & "            <div id=""MsgToUserText"">" & vbCrLf & "            </div>" & vbCrLf & "        </div>" & vbCrLf & vbCrLf & "    "))
@@ -2052,13 +1963,13 @@ Public Class insurance_approveorrejectrequest_aspx
     End Sub
 
     Private Sub __Render__control1(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
-        Me.WriteUTF8ResourceString(__w, 2624, 2853, True)
+        Me.WriteUTF8ResourceString(__w, 1082, 600, True)
         __w.Write(HttpUtility.JavaScriptStringEncode(Request("ReqNo")))
         __w.Write("' + ""&Mode=Q&Type=S"";" & vbCrLf & "                var url = ""InsPrintPreview.aspx?Inc_slno="" + '")
         __w.Write(HttpUtility.JavaScriptStringEncode(Request("ReqNo")))
         __w.Write("' + ""&Mode=Q&Page=Prereq&Type=P"";" & vbCrLf & "                // var url = 'InsPrintPreview.aspx?Mode=Q&Type=P&Slno=' + '")
         __w.Write(HttpUtility.JavaScriptStringEncode(Request("ReqNo")))
-        Me.WriteUTF8ResourceString(__w, 5477, 11266, True)
+        Me.WriteUTF8ResourceString(__w, 1682, 1773, True)
         __w.Write(HttpUtility.JavaScriptStringEncode(Request("Pt_No")))
         __w.Write("' + '&IpNo=' + '")
         __w.Write(HttpUtility.JavaScriptStringEncode(Request("IpNo")))
@@ -2066,9 +1977,9 @@ Public Class insurance_approveorrejectrequest_aspx
         __w.Write(HttpUtility.JavaScriptStringEncode(Request("DoCode")))
         __w.Write("' + '&AdmitDate=' + '")
         __w.Write(HttpUtility.JavaScriptStringEncode(Request("DoCode")))
-        Me.WriteUTF8ResourceString(__w, 16743, 7965, True)
+        Me.WriteUTF8ResourceString(__w, 3455, 1290, True)
         __w.Write(gridclaimfile_list.ClientID)
-        Me.WriteUTF8ResourceString(__w, 24708, 14938, True)
+        Me.WriteUTF8ResourceString(__w, 4745, 1179, True)
         parameterContainer.Controls(0).RenderControl(__w)
         __w.Write(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf)
     End Sub

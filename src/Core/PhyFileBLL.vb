@@ -1,0 +1,4 @@
+Namespace Cylaza.Mediware.CAS.Core
+    Public Class PhyFileBLL
+    End Class
+End Namespace

@@ -1,0 +1,4 @@
+Namespace Cylaza.Mediware.CAS.SqlDataLayer
+    Public Class UserProfileDAL
+    End Class
+End Namespace
