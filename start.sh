@@ -23,7 +23,7 @@ pg_ctlcluster 15 main start 2>/dev/null || true
 psql_admin() { su postgres -c "psql -v ON_ERROR_STOP=1 -qAt $*"; }
 [ "$(psql_admin "-c \"SELECT 1 FROM pg_roles WHERE rolname = 'cas'\"")" = 1 ] || psql_admin "-c \"CREATE ROLE cas LOGIN PASSWORD 'cas'\""
 [ "$(psql_admin "-c \"SELECT 1 FROM pg_database WHERE datname = 'cas'\"")" = 1 ] || psql_admin "-c \"CREATE DATABASE cas OWNER cas\""
-export PGPASSWORD=cas
+export PGPASSWORD=cas PGOPTIONS="-c client_min_messages=warning"
 db() { psql -h 127.0.0.1 -U cas -d cas -v ON_ERROR_STOP=1 -qAt "$@"; }
 if [ "${1:-}" = "--reset" ] || [ "$(db -c "SELECT to_regclass('hospital') IS NOT NULL")" != t ]; then
     db -f "$root/src/Database/schema.sql" -f "$root/stubs/sample-data.sql" >/dev/null

@@ -45,6 +45,7 @@ INSERT INTO pre_request_doc (prereq_slno, idn_sequence, filepath, idc_status) VA
     (1, 2, 'estimate.txt', 'S'),
     (2, 1, 'admission-note.txt', 'S'),
     (5, 1, 'mri-order.txt', 'S'),
+    (5, 2, 'mri-referral.txt', 'D'),
     (6, 1, 'endoscopy-estimate.txt', 'S'),
     (6, 2, 'approval-letter.txt', 'A');
 
