@@ -47,11 +47,14 @@ Public Class JobTests
         For Each id As String In {"txtApprAmnt", "txtApprovalCode", "txtAppDate", "txtRemarks", "op_Status"}
             Assert.Contains("disabled=", Site.TagOf(clerkPage, id))
         Next
-        Dim adminPage As String = New Site("ADMIN").Open(6, "PT0006")
+        Dim admin As New Site("ADMIN")
+        Dim adminPage As String = admin.Open(6, "PT0006")
         For Each id As String In {"txtApprAmnt", "txtApprovalCode", "txtAppDate"}
             Assert.DoesNotContain("disabled=", Site.TagOf(adminPage, id))
         Next
         Assert.Contains("disabled=", Site.TagOf(adminPage, "txtRemarks"))
+        Assert.Contains("ShowSuccess();", Site.Scripts(admin.PostBack("txtApprAmnt", "2400", "txtApprovalCode", "APR-601", "btSave", "Save")))
+        Assert.Equal("A 2400.000 APR-601 Approved in full", Db.Scalar("SELECT status || ' ' || appr_amount || ' ' || approve_code || ' ' || appr_remarks FROM pre_request WHERE prereq_slno = 6"))
     End Sub
 
     <Fact>
