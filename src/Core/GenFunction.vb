@@ -1,7 +1,6 @@
 Imports System.Globalization
 Imports System.IO
 Imports System.Web.Hosting
-Imports Cylaza.Mediware.CAS.Domain
 
 Namespace Cylaza.Mediware.CAS.Core
     Public Class GenFunction
