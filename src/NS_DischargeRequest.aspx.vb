@@ -280,7 +280,7 @@ Partial Public Class NS_DischargeRequest
                         If (icu <> "") Then
                             dtRespectiveBedDetails.Clear()
                             dtRespectiveBedDetails = InsBl.GetIPcreditLimit(pt_relation, icu)
-                            If dtRespectiveBedDetails.Rows.Count > 0 Then
+                            If dtRespectiveBedDetails.Rows.Count > 0 And hidipval.Value <> "IS" Then
                                 _genfn.RunScript(Me, "UserMsgBox('Do you want to Update Ip Credit Limit Amount  ?','Save Confirmation')")
 
                                 Exit Sub
@@ -539,8 +539,8 @@ Partial Public Class NS_DischargeRequest
 
             divLbl_pId.InnerText = Request.QueryString("Pt_No").ToString & " / " & dtPreReq.Rows(0)("TYPE").ToString
 
-            divLbl_PatientName.InnerText = dtPreReq.Rows(0)("SalDesc")
-            If (dtPreReq.Rows(0)("SalDesc").ToString.Trim.Last() = ".") Then
+            divLbl_PatientName.InnerText = dtPreReq.Rows(0)("SalDesc").ToString
+            If (dtPreReq.Rows(0)("SalDesc").ToString.Trim = "" OrElse dtPreReq.Rows(0)("SalDesc").ToString.Trim.Last() = ".") Then
                 divLbl_PatientName.InnerText = divLbl_PatientName.InnerText & " " & dtPreReq.Rows(0)("PatientName")
             Else
                 divLbl_PatientName.InnerText = divLbl_PatientName.InnerText & ". " & dtPreReq.Rows(0)("PatientName")
@@ -1173,7 +1173,7 @@ Partial Public Class NS_DischargeRequest
 
                     Else
                         If txt_apprfileupload.FileName <> "" Then
-
+                            RunScript("ShowError('Warning','File upload failed');")
                         End If
 
                     End If
@@ -1278,13 +1278,16 @@ Partial Public Class NS_DischargeRequest
 
                     ' Get Stream of the file
                     ftpReq.ContentLength = buffer.Length
-                    Dim reqStream As Stream = ftpReq.GetRequestStream()
-                    reqStream.Write(buffer, 0, buffer.Length)
-                    reqStream.Close()
+                    Using reqStream As Stream = ftpReq.GetRequestStream()
+                        reqStream.Write(buffer, 0, buffer.Length)
+                        reqStream.Close()
+                    End Using
 
                     ' Get Response
                     Dim ftpResp As FtpWebResponse = DirectCast(ftpReq.GetResponse(), FtpWebResponse)
+                    ftpResp.Close()
                 Catch ex As WebException
+                    IO.File.Delete(sFilePath & TimeExt & strNewFile)
 
                     Dim ftpResp As FtpWebResponse = DirectCast(ex.Response, FtpWebResponse)
 
@@ -1393,12 +1396,14 @@ Partial Public Class NS_DischargeRequest
         Catch ex As WebException
             Dim resp As FtpWebResponse = DirectCast(ex.Response, FtpWebResponse)
             If resp.StatusCode = FtpStatusCode.ActionNotTakenFileUnavailable Then
+                resp.Close()
                 Return True
 
             Else
                 resp.Close()
                 Dim gen As New GenFunction
                 gen.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message.ToString & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex)
+                Return False
             End If
         End Try
         Return True
@@ -1426,6 +1431,7 @@ Partial Public Class NS_DischargeRequest
             dv1.Columns.Add("sfilepath")
             dv1.Columns.Add("IQC_SLNO")
             dv1.Columns.Add("IDN_SEQUENCE")
+            Me.ViewState("items") = ""
 
             For m = 0 To (gridclaimfile_list.Rows.Count - 1)
                 If CStr(CType(gridclaimfile_list.Rows(m).FindControl("hidIqcSlno_cl"), HtmlInputHidden).Value) <> "" Then
@@ -1438,6 +1444,7 @@ Partial Public Class NS_DischargeRequest
                     dr1("IDN_SEQUENCE") = CType(gridclaimfile_list.Rows(m).FindControl("hidseq_cl"), HtmlInputHidden).Value
                     dr1.EndEdit()
                     dv1.Rows.Add(dr1)
+                    If dr1("IDN_SEQUENCE") = "" Then Me.ViewState("items") += dr1("sfpath") & "~"
                     mc = mc + 1
                 End If
             Next

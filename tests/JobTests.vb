@@ -26,6 +26,8 @@ Public Class JobTests
         Assert.Equal({"referral.txt", "estimate.txt"}, Site.GridFiles(page, "txtfilename"))
         Assert.Contains("/docs/PatientDocs/PT0001/PreApprovalRequest/referral.txt", page)
         Assert.Equal("pdf, jpg, jpeg, png, doc, docx, txt", Site.ValueOf(page, "lbltypeNames"))
+        Dim withAdmitDate As String = New Site().Fetch(Site.BaseUrl & "/Insurance/ApproveOrRejectRequest.aspx?ReqNo=1&Pt_No=PT0001&IpNo=&DoCode=DOC01&AdmitDate=01/12/2026")
+        Assert.Contains("&DoCode=' + 'DOC01' + '&AdmitDate=' + '01/12/2026'", withAdmitDate)
     End Sub
 
     <Fact>
@@ -58,13 +60,17 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J1_Extension_ShowsTheExtensionsFigures_AndASalutationWithoutDotGetsOne()
+    Public Sub J1_Extension_ShowsTheExtensionsFigures_AndTheNameWithItsSalutationOrNone()
         Dim page As String = New Site().Open(4, "PT0004")
         Assert.Equal("8000.00", Site.ValueOf(page, "divLbl_ReqAmnt"))
         Assert.Equal("07/12/2026", Site.ValueOf(page, "divLbl_reqDate"))
         Assert.Equal("2", Site.ValueOf(page, "divLbl_NoOfDays"))
         Assert.Equal("Ms. Nina Nobed", Site.ValueOf(page, "divLbl_PatientName"))
         Assert.Equal("Mrs. Mary Ward", Site.ValueOf(New Site().Open(2, "PT0002"), "divLbl_PatientName"))
+        Db.Execute("UPDATE patient SET sal_desc = '' WHERE pt_no = 'PT0001'")
+        page = New Site().Open(1, "PT0001")
+        Assert.Equal("John Op", Site.ValueOf(page, "divLbl_PatientName"))
+        Assert.Equal("Good Health Insurance", Site.ValueOf(page, "divLbl_InsComp"))
     End Sub
 
     <Fact>
@@ -125,6 +131,8 @@ Public Class JobTests
         site.Open(3, "PT0003")
         Assert.Contains("UserMsgBox(", Approve(site, "1000"))
         Assert.Equal("5000.000|P", Db.Scalar("SELECT credit_limit::text FROM ip_credit_limit WHERE ip_no = 'IP0003' UNION ALL SELECT status FROM pre_request WHERE prereq_slno = 3"))
+        Assert.Contains("ShowSuccess();", Approve(site, "1000", "hidipval", "IS"))
+        Assert.Equal("6000.000|A", Db.Scalar("SELECT credit_limit::text FROM ip_credit_limit WHERE ip_no = 'IP0003' UNION ALL SELECT status FROM pre_request WHERE prereq_slno = 3"))
         site.Open(4, "PT0004")
         Assert.Contains("ShowSuccess();", Approve(site, "1000"))
         Assert.Equal("1000.000|A", Db.Scalar("SELECT approved_amount::text FROM patient_insurance WHERE ins_slno = 4 UNION ALL SELECT status FROM pre_request WHERE prereq_slno = 4"))
@@ -200,11 +208,13 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J8_UploadAttachment_WithoutFileOrOfAnotherType_SaysSo()
+    Public Sub J8_UploadAttachment_WithoutFileOrOfAnotherTypeOrFailing_SaysSo()
         Dim site As New Site()
         site.Open(1, "PT0001")
         Assert.Contains("Please select a file to upload", Site.Scripts(site.PostBack("btn_upload", "Upload")))
         Assert.Contains("Uploaded file type is not allowed", Site.Scripts(site.Upload("tool.exe", "MZ")))
+        Db.Execute("UPDATE hospital SET hoc_ftp_password = 'wrong'")
+        Assert.Contains("File upload failed", Site.Scripts(site.Upload("scan.txt", "scanned letter")))
     End Sub
 
     <Fact>
@@ -219,6 +229,11 @@ Public Class JobTests
         Assert.Empty(Site.GridFiles(panel, "txt_cl_filename"))
         Assert.Empty(Site.GridFiles(site.Open(6, "PT0006"), "txt_cl_filename"))
         Assert.Contains("approval-letter.txt", page)
+        site.Open(1, "PT0001")
+        site.Upload("scan.txt", "scanned letter")
+        site.AsyncPostBack("btngrdreload_cl", "gridclaimfile_list$ctl02$hidIqcSlno_cl", "")
+        Assert.Contains("ShowSuccess();", Site.Scripts(site.PostBack("op_Status", "R", "btSave", "Save")))
+        Assert.Equal("", Db.Scalar("SELECT filepath FROM pre_request_doc WHERE prereq_slno = 1 AND idc_status = 'R'"))
     End Sub
 
     <Fact>

@@ -39,7 +39,12 @@ Public Class Site
         form("__ASYNCPOST") = "true"
         Dim request As New HttpRequestMessage(HttpMethod.Post, Url) With {.Content = New FormUrlEncodedContent(form)}
         request.Headers.Add("X-MicrosoftAjax", "Delta=true")
-        Return Send(request)
+        Dim delta As String = Send(request)
+        ' The hidden fields (view state) that the answer carries replace the page's, as the browser's script does.
+        For Each m As Match In Regex.Matches(delta, "\|hiddenField\|(\w+)\|([^|]*)\|")
+            Page = Regex.Replace(Page, "(id=""" & m.Groups(1).Value & """ value="")[^""]*", "${1}" & m.Groups(2).Value)
+        Next
+        Return delta
     End Function
 
     ' Chooses a file and presses Upload.
