@@ -24,8 +24,8 @@ Partial Public Class NS_DischargeRequest
             If Not IsPostBack Then
                 Dim hosdto As New HospitalDto
                 Dim hosbll As New HospitalBLL
-                Dim crita As New Criteria
-                hosdto = hosbll.Retrieve(crita)(0)
+                Dim hosCriteria As New Criteria
+                hosdto = hosbll.Retrieve(hosCriteria)(0)
                 hidDecimal.Value = IIf(hosdto.HospitalDecimal = 0, 2, hosdto.HospitalDecimal)
                 txtApprAmnt.Value = FormatNumber(0, hidDecimal.Value)
 
@@ -112,9 +112,9 @@ Partial Public Class NS_DischargeRequest
                             QueryPath = Filepath.Split(",")
                             cntQueryPath = QueryPath.Length
                             If cntQueryPath > 0 Then
-                                Dim mcInExpln As Integer
-                                For mcInExpln = 0 To (cntQueryPath - 1)
-                                    temMessage += "<a target='_blank' href='" & HttpUtility.HtmlEncode(weburl & "/" & QueryPath(mcInExpln)) & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
+                                Dim fileIndex As Integer
+                                For fileIndex = 0 To (cntQueryPath - 1)
+                                    temMessage += "<a target='_blank' href='" & HttpUtility.HtmlEncode(weburl & "/" & QueryPath(fileIndex)) & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
                                 Next
                             End If
                         End If
@@ -146,10 +146,10 @@ Partial Public Class NS_DischargeRequest
                             enQueryPath = Filepath.Split(",")
                             cntQueryPath = enQueryPath.Length
                             If cntQueryPath > 0 Then
-                                Dim mcInExpln As Integer
-                                For mcInExpln = 0 To (cntQueryPath - 1)
+                                Dim fileIndex As Integer
+                                For fileIndex = 0 To (cntQueryPath - 1)
 
-                                    temMessage += "<a target='_blank' href='" & HttpUtility.HtmlEncode(weburl & "/" & enQueryPath(mcInExpln)) & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
+                                    temMessage += "<a target='_blank' href='" & HttpUtility.HtmlEncode(weburl & "/" & enQueryPath(fileIndex)) & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
                                 Next
                             End If
                         End If
@@ -230,15 +230,15 @@ Partial Public Class NS_DischargeRequest
             Dim appDate As Date
             Dim InsBl As New InsuranceBLL
             Dim insDto As New InsurancePreRequestMasterDto
-            Dim pre_Code As String = ""
+            Dim insSlno As String = ""
             Dim dtHospital As New DataTable
             Dim dtRecords As New DataTable
             Dim ho_code As String = ""
-            Dim pt_relation As String = ""
+            Dim ipNo As String = ""
             Dim dtPolicy As New DataTable
-            Dim icu As String = ""
+            Dim cuCode As String = ""
             Dim dcode As String = ""
-            Dim getInsSlno As String = ""
+            Dim preReqSlno As String = ""
             Dim insQuery As String = ""
             Dim UpdatedAmnt As String = ""
             Dim Vcapl_Slno As Integer = 0
@@ -260,8 +260,8 @@ Partial Public Class NS_DischargeRequest
 
             If dtPatientInsurance.Rows.Count > 0 Then
 
-                pre_Code = dtPatientInsurance.Rows(0)("INS_SLNO").ToString()
-                getInsSlno = dtPatientInsurance.Rows(0)("PreReqSlNo").ToString()
+                insSlno = dtPatientInsurance.Rows(0)("INS_SLNO").ToString()
+                preReqSlno = dtPatientInsurance.Rows(0)("PreReqSlNo").ToString()
                 patientinsReqAmt = txtApprAmnt.Value
 
                 If dtPatientInsurance.Rows(0)("TYPE").ToString = "IP" Then
@@ -273,13 +273,13 @@ Partial Public Class NS_DischargeRequest
                     If dtRespectiveBedDetails.Rows.Count > 0 Then
 
                         vsc_slno = dtRespectiveBedDetails.Rows(0)("bd_code").ToString()
-                        pt_relation = dtRespectiveBedDetails.Rows(0)("IP_NO").ToString()
-                        icu = dtRespectiveBedDetails.Rows(0)("cu_code").ToString()
+                        ipNo = dtRespectiveBedDetails.Rows(0)("IP_NO").ToString()
+                        cuCode = dtRespectiveBedDetails.Rows(0)("cu_code").ToString()
 
 
-                        If (icu <> "") Then
+                        If (cuCode <> "") Then
                             dtRespectiveBedDetails.Clear()
-                            dtRespectiveBedDetails = InsBl.GetIPcreditLimit(pt_relation, icu)
+                            dtRespectiveBedDetails = InsBl.GetIPcreditLimit(ipNo, cuCode)
                             If dtRespectiveBedDetails.Rows.Count > 0 And hidipval.Value <> "IS" Then
                                 _genfn.RunScript(Me, "UserMsgBox('Do you want to Update Ip Credit Limit Amount  ?','Save Confirmation')")
 
@@ -336,8 +336,8 @@ Partial Public Class NS_DischargeRequest
                             dtPatientInsurance.Clear()
                             dtPatientInsurance = InsBl.GetInsurancePreRequest(Request.QueryString("ReqNo").ToString)
                             If (dtPatientInsurance.Rows.Count > 0) Then
-                                pre_Code = dtPatientInsurance.Rows(0)("INS_SLNO").ToString()
-                                getInsSlno = dtPatientInsurance.Rows(0)("PreReqSlNo").ToString()
+                                insSlno = dtPatientInsurance.Rows(0)("INS_SLNO").ToString()
+                                preReqSlno = dtPatientInsurance.Rows(0)("PreReqSlNo").ToString()
                                 patientinsReqAmt = txtApprAmnt.Value
 
                                 If dtPatientInsurance.Rows(0)("TYPE").ToString = "IP" Then
@@ -349,39 +349,39 @@ Partial Public Class NS_DischargeRequest
                                     If dtRespectiveBedDetails.Rows.Count > 0 Then
 
                                         vsc_slno = dtRespectiveBedDetails.Rows(0)("bd_code").ToString()
-                                        pt_relation = dtRespectiveBedDetails.Rows(0)("IP_NO").ToString()
-                                        icu = dtRespectiveBedDetails.Rows(0)("cu_code").ToString()
+                                        ipNo = dtRespectiveBedDetails.Rows(0)("IP_NO").ToString()
+                                        cuCode = dtRespectiveBedDetails.Rows(0)("cu_code").ToString()
 
 
-                                        If (icu <> "") Then
+                                        If (cuCode <> "") Then
                                             dtRespectiveBedDetails.Clear()
-                                            dtRespectiveBedDetails = InsBl.GetIPcreditLimit(pt_relation, icu)
+                                            dtRespectiveBedDetails = InsBl.GetIPcreditLimit(ipNo, cuCode)
                                             If dtRespectiveBedDetails.Rows.Count > 0 Then
 
                                                 existingAmt = dtRespectiveBedDetails.Rows(0)("CREDIT_LIMIT").ToString()
                                                 patientinsReqAmt = Val(patientinsReqAmt) + Val(existingAmt)
 
                                                 If hidipval.Value = "IS" Then
-                                                    InsBl.UpdateIPcreditLimit(pt_relation, icu, Val(patientinsReqAmt), insDto, "Approve", pre_Code)
+                                                    InsBl.UpdateIPcreditLimit(ipNo, cuCode, Val(patientinsReqAmt), insDto, "Approve", insSlno)
 
                                                 End If
                                             Else
-                                                InsBl.SaveIPCreditLimit(pt_relation, icu, Val(patientinsReqAmt), insCode, ho_code, insDto, "Approve", pre_Code)
+                                                InsBl.SaveIPCreditLimit(ipNo, cuCode, Val(patientinsReqAmt), insCode, ho_code, insDto, "Approve", insSlno)
                                             End If
                                         End If
                                     Else
 
-                                        InsBl.UpdateIPPatInsurance(Val(patientinsReqAmt), insDto, "Approve", pre_Code)
+                                        InsBl.UpdateIPPatInsurance(Val(patientinsReqAmt), insDto, "Approve", insSlno)
                                     End If
-                                    InsBl.updateSeperateInsuranceFile(insDto, "Approve", ho_code, getInsSlno, pre_Code, pt_relation)
+                                    InsBl.updateSeperateInsuranceFile(insDto, "Approve", ho_code, preReqSlno, insSlno, ipNo)
                                 Else
-                                    InsBl.UpdateOPPatInsurance(Val(patientinsReqAmt), insDto, "Approve", pre_Code)
+                                    InsBl.UpdateOPPatInsurance(Val(patientinsReqAmt), insDto, "Approve", insSlno)
                                 End If
 
-                                InsBl.UpdateInsurencePreRequest(insDto, "Approve", pt_relation)
+                                InsBl.UpdateInsurencePreRequest(insDto, "Approve", ipNo)
                             End If
                         Else
-                            InsBl.UpdateInsurencePreRequest(insDto, "Approve", pt_relation)
+                            InsBl.UpdateInsurencePreRequest(insDto, "Approve", ipNo)
                         End If
                     End If
                     RunScript("ShowSuccess();")
@@ -1202,10 +1202,10 @@ Partial Public Class NS_DischargeRequest
 
             dtWebLink = insbll.Getweblink()
 
-            Dim fsz As New SettingsBLL
+            Dim settingsBl As New SettingsBLL
             Dim sdto As New HospitalSettingsDto
 
-            sdto = fsz.GetHospitalSettings()
+            sdto = settingsBl.GetHospitalSettings()
             Dim ArrayFName(2) As String
             If FolderCreate(folderName, sdto.FtpUserName, sdto.FtpPassword, sdto.FtpImagePath, patientfolder) = True Then
                 Getweb_url = sdto.FtpImagePath & "/" & folderName
@@ -1459,7 +1459,7 @@ Partial Public Class NS_DischargeRequest
 
     Private Sub EditDelRights()
         Try
-            Dim da As New MenuBLL
+            Dim menuBl As New MenuBLL
             Dim ds As New DataTable
             Dim dt As New DataTable
             Dim Sql As New StringBuilder()
@@ -1470,7 +1470,7 @@ Partial Public Class NS_DischargeRequest
             Dim dtoUserRights As New UserRightsDto
             Dim oUserDal As New Cylaza.Mediware.CAS.SqlDataLayer.UserProfileDAL
 
-            dt = da.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "IN", "S", "")
+            dt = menuBl.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "IN", "S", "")
             If dt.Rows.Count > 0 Then
                 For n = 0 To dt.Rows.Count - 1
                     If dt.Rows(n)("CMENU_UNIQUEID").ToString = "ALLOW_APPROVED_AMOUNT" Then
