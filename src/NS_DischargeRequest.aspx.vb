@@ -52,15 +52,12 @@ Partial Public Class NS_DischargeRequest
         Dim genFn As New GenFunction
 
         Dim InsureBl As New InsuranceBLL
-        Dim dtQueryDetails As New DataTable()
 
         Dim dtQueryData As New DataTable()
         Dim QueryPath() As String
         Dim enQueryPath() As String
         Dim Filepath As String
         Dim cntQueryPath As Integer
-        Dim inpreReqDto As New InsurancePreRequestMasterDto
-        Dim MyDate As String
         Dim temMessage As String
         Try
             Dim InsBl As New InsuranceBLL
@@ -91,7 +88,6 @@ Partial Public Class NS_DischargeRequest
 
             If Not IsNothing(dtQueryData) AndAlso dtQueryData.Rows.Count > 0 Then
                 temMessage = "<table id='tblIssItem' class='mdl_rigt_cntnt_table CommonTable' style='width:100%;height:auto;colour:black; border:none;padding:7px;'>"
-                MyDate = IIf(IsDBNull(dtQueryData.Rows(0)("QDATE")), "", dtQueryData.Rows(0)("QDATE"))
 
                 Dim quCountRow As Integer
                 For quCountRow = 0 To dtQueryData.Rows.Count - 1
@@ -218,33 +214,20 @@ Partial Public Class NS_DischargeRequest
 
     Protected Sub SaveButton_Click(sender As Object, e As EventArgs) Handles btSave.Click
         Try
-            Dim iEnable As Integer
             Dim dtRespectiveBedDetails As DataTable
             Dim dtPatientInsurance As DataTable
             Dim existingAmt As String = ""
-            Dim pattype As String = ""
             Dim insCode As String = ""
-            Dim vsc_slno As String = ""
-            Dim type As String = ""
             Dim patientinsReqAmt As String = ""
             Dim appDate As Date
             Dim InsBl As New InsuranceBLL
             Dim insDto As New InsurancePreRequestMasterDto
             Dim insSlno As String = ""
             Dim dtHospital As New DataTable
-            Dim dtRecords As New DataTable
             Dim ho_code As String = ""
             Dim ipNo As String = ""
-            Dim dtPolicy As New DataTable
             Dim cuCode As String = ""
-            Dim dcode As String = ""
             Dim preReqSlno As String = ""
-            Dim insQuery As String = ""
-            Dim UpdatedAmnt As String = ""
-            Dim Vcapl_Slno As Integer = 0
-            Dim ins_ApprFilePath As String = ""
-            Dim strreplace As String = Me.ViewState("Weburlreplcd")
-            Dim extSubmitQuery As String = """External Query Submitted"""
 
             If txtAppDate.Value = "" Then
                 appDate = Date.Today
@@ -265,14 +248,12 @@ Partial Public Class NS_DischargeRequest
                 patientinsReqAmt = txtApprAmnt.Value
 
                 If dtPatientInsurance.Rows(0)("TYPE").ToString = "IP" Then
-                    pattype = dtPatientInsurance.Rows(0)("TYPE").ToString
                     insCode = dtPatientInsurance.Rows(0)("InsCode").ToString
                     dtPatientInsurance.Clear()
                     dtRespectiveBedDetails = InsBl.GetRespectiveBedDetails(Request.QueryString("Pt_No").ToString)
 
                     If dtRespectiveBedDetails.Rows.Count > 0 Then
 
-                        vsc_slno = dtRespectiveBedDetails.Rows(0)("bd_code").ToString()
                         ipNo = dtRespectiveBedDetails.Rows(0)("IP_NO").ToString()
                         cuCode = dtRespectiveBedDetails.Rows(0)("cu_code").ToString()
 
@@ -341,14 +322,12 @@ Partial Public Class NS_DischargeRequest
                                 patientinsReqAmt = txtApprAmnt.Value
 
                                 If dtPatientInsurance.Rows(0)("TYPE").ToString = "IP" Then
-                                    pattype = dtPatientInsurance.Rows(0)("TYPE").ToString
                                     insCode = dtPatientInsurance.Rows(0)("InsCode").ToString
                                     dtPatientInsurance.Clear()
                                     dtRespectiveBedDetails = InsBl.GetRespectiveBedDetails(Request.QueryString("Pt_No").ToString)
 
                                     If dtRespectiveBedDetails.Rows.Count > 0 Then
 
-                                        vsc_slno = dtRespectiveBedDetails.Rows(0)("bd_code").ToString()
                                         ipNo = dtRespectiveBedDetails.Rows(0)("IP_NO").ToString()
                                         cuCode = dtRespectiveBedDetails.Rows(0)("cu_code").ToString()
 
@@ -531,7 +510,6 @@ Partial Public Class NS_DischargeRequest
         Try
             Dim insbll As New InsuranceBLL
             Dim dtPreReq As New DataTable
-            Dim genfn As New GenFunction
             hdnSlno.Value = Request.QueryString("ReqNo")
             hdn_patientno.Value = Request.QueryString("Pt_No")
             'SS-630
@@ -744,10 +722,7 @@ Partial Public Class NS_DischargeRequest
                         grdfilelist.DataBind()
 
                         ''check multiple files
-                        Dim part1_index, part2_index As Integer
 
-                        part1_index = dtPreReq.Rows(0)("sfilepath").ToString.LastIndexOf("/") + 1
-                        part2_index = dtPreReq.Rows(0)("sfilepath").ToString.Length - (dtPreReq.Rows(0)("sfilepath").ToString.LastIndexOf("/") + 1)
                         Dim mtchsfilepath As String
                         mtchsfilepath = dtPreReq.Rows(0)("sfilepath").ToString()
                         Me.ViewState("Weburlreplcd") = mtchsfilepath
@@ -794,8 +769,6 @@ Partial Public Class NS_DischargeRequest
             Else
                 If IsDBNull(dtPreReq.Rows(0)("sfilepath")) = False Then
                     Dim table_1 As DataTable
-                    Dim table_2 As DataTable
-                    table_2 = New DataTable
                     table_1 = New DataTable
                     table_1.Columns.Add("SlNo")
                     table_1.Columns.Add("sfpath")
@@ -865,10 +838,7 @@ Partial Public Class NS_DischargeRequest
                         table1.Rows.Add(dr1)
                     Next
                     ''check multiple files
-                    Dim part3_index, part4_index As Integer
 
-                    part3_index = dtPreReq.Rows(0)("sfilepath").ToString.LastIndexOf("/") + 1
-                    part4_index = dtPreReq.Rows(0)("sfilepath").ToString.Length - (dtPreReq.Rows(0)("sfilepath").ToString.LastIndexOf("/") + 1)
                     Dim mtchsfilepath1 As String
                     mtchsfilepath1 = dtPreReq.Rows(0)("sfilepath").ToString()
                     Me.ViewState("Weburlreplcd") = mtchsfilepath1
@@ -947,7 +917,6 @@ Partial Public Class NS_DischargeRequest
         Try
             Dim insbll As New InsuranceBLL
             Dim dtPreReq As New DataTable
-            Dim genfn As New GenFunction
             hdnSlno.Value = Request.QueryString("ReqNo")
             hdn_patientno.Value = Request.QueryString("Pt_No")
             dtPreReq = insbll.GetInsurancePreRequest(Request.QueryString("ReqNo").ToString)
@@ -1099,13 +1068,9 @@ Partial Public Class NS_DischargeRequest
 
     Public Sub uploadfile()
         Me.ViewState("Ftypes") = ".pdf"
-        Dim zz As New ClassDbFunctions
-        Dim phybll As New PhyFileBLL
-        Dim dt As New DataTable
         Dim folderName As String
         Dim folderPath As String = Server.MapPath(".") & "\..\Documents\Temp\"
         Dim Pt() As String
-        Dim PatientNo As String
 
         Pt = divLbl_pId.InnerText.Split("/")
         folderName = "PatientDocs/" & Pt(0).Trim & "/PreApprovalRequest"
@@ -1192,10 +1157,7 @@ Partial Public Class NS_DischargeRequest
     End Sub
     Private Function FileUpload(ByVal FileName As String, ByVal sFilePath As String, folderName As String, patientfolder As String) As Boolean
         Dim insbll As New InsuranceBLL
-        Dim folder As New InsuranceDto
-        Dim zz As New ClassDbFunctions
 
-        Dim Getweb_url As String
         Try
             Dim dtWebLink As DataTable
             'SS-630
@@ -1208,7 +1170,6 @@ Partial Public Class NS_DischargeRequest
             sdto = settingsBl.GetHospitalSettings()
             Dim ArrayFName(2) As String
             If FolderCreate(folderName, sdto.FtpUserName, sdto.FtpPassword, sdto.FtpImagePath, patientfolder) = True Then
-                Getweb_url = sdto.FtpImagePath & "/" & folderName
 
                 Dim position As Integer = FileName.LastIndexOf(".")
                 If position > 0 Then
@@ -1319,16 +1280,13 @@ Partial Public Class NS_DischargeRequest
                     ImageFile.Visible = True
                     _a_file.Visible = True
                     _a_file.HRef = folderName & "/" & strNewFile
-                    Dim strNewFilePath As String = strNewFile
                 End If
 
                 Dim table_1, dv As DataTable
 
                 table_1 = New DataTable
                 dv = New DataTable
-                Dim trIndex As String = ""
                 Dim mc As Integer = 0
-                Dim mcInfo As Boolean = False
 
                 Me.ViewState("items") += strNewFile & "~"
                 table_1.Columns.Add("SlNo")
@@ -1423,7 +1381,6 @@ Partial Public Class NS_DischargeRequest
         Dim dv1 As New DataTable
         Dim m As Integer
         Dim mc As Integer = 1
-        Dim checkcloseonce As String = ""
         m = 0
         Try
             dv1.Columns.Add("SlNo")
@@ -1460,15 +1417,10 @@ Partial Public Class NS_DischargeRequest
     Private Sub EditDelRights()
         Try
             Dim menuBl As New MenuBLL
-            Dim ds As New DataTable
             Dim dt As New DataTable
-            Dim Sql As New StringBuilder()
-            Dim ID As String = ""
             Dim n As Integer
             hidApprovalEdit.Value = "N"
 
-            Dim dtoUserRights As New UserRightsDto
-            Dim oUserDal As New Cylaza.Mediware.CAS.SqlDataLayer.UserProfileDAL
 
             dt = menuBl.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "IN", "S", "")
             If dt.Rows.Count > 0 Then

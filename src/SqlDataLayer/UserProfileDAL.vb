@@ -1,4 +1,0 @@
-Namespace Cylaza.Mediware.CAS.SqlDataLayer
-    Public Class UserProfileDAL
-    End Class
-End Namespace
