@@ -1,10 +1,8 @@
-Imports System.Net.Sockets
 Imports System.Web
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
 Imports System.IO
-Imports System.Data.SqlClient
 Imports System.Data
 Imports System.Globalization
 
