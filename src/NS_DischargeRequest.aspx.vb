@@ -707,7 +707,7 @@ Partial Public Class NS_DischargeRequest
                     dv3 = dtPreReq.DefaultView.ToTable
                     If dv3.Rows.Count > 0 Then
                         For m = 0 To dv3.Rows.Count - 1
-                            newpart = Val(m) + 1
+                            newpart = m + 1
                             dr3 = vt1.NewRow()
                             dr3("SlNo") = newpart
                             dr3("sfpath") = dv3.Rows(m)("filepath").ToString
@@ -826,7 +826,7 @@ Partial Public Class NS_DischargeRequest
                 dv = dtPreReq.DefaultView.ToTable
                 If dv.Rows.Count > 0 Then
                     For n = 0 To dv.Rows.Count - 1
-                        newpart = Val(n) + 1
+                        newpart = n + 1
                         dr1 = table1.NewRow()
                         dr1("SlNo") = newpart
                         dr1("sfpath") = dv.Rows(n)("filepath").ToString
@@ -866,7 +866,7 @@ Partial Public Class NS_DischargeRequest
                 If Me.ViewState("Weburlreplcd") <> Nothing Or Me.ViewState("Weburlreplcd") <> "" Then
                     m1 = gridclaimfile_list.Rows.Count - 1
                     Dim rw4 As DataRow = table1.NewRow()
-                    rw4("SlNo") = Val(m1) + 1
+                    rw4("SlNo") = m1 + 1
                     rw4("sfpath") = CType(gridclaimfile_list.Rows(m1).FindControl("txt_cl_filename"), HtmlInputText).Value
                     rw4("sfilepath") = CType(gridclaimfile_list.Rows(m1).FindControl("hid_cl_filepath"), HtmlInputHidden).Value
                     rw4("IQC_SLNO") = CType(gridclaimfile_list.Rows(m1).FindControl("hidIqcSlno_cl"), HtmlInputHidden).Value
@@ -983,7 +983,7 @@ Partial Public Class NS_DischargeRequest
                 dv = dtPreReq.DefaultView.ToTable
                 If dv.Rows.Count > 0 Then
                     For n = 0 To dv.Rows.Count - 1
-                        newpart = Val(n) + 1
+                        newpart = n + 1
                         dr1 = table1.NewRow()
 
                         dr1("SlNo") = newpart
@@ -1011,7 +1011,7 @@ Partial Public Class NS_DischargeRequest
                 If Me.ViewState("Weburlreplcd") <> Nothing Or Me.ViewState("Weburlreplcd") <> "" Then
                     m = gridclaimfile_list.Rows.Count - 1
                     Dim rw4 As DataRow = table1.NewRow()
-                    rw4("SlNo") = Val(m) + 1
+                    rw4("SlNo") = m + 1
                     rw4("sfpath") = CType(gridclaimfile_list.Rows(m).FindControl("txt_cl_filename"), HtmlInputText).Value
                     rw4("sfilepath") = CType(gridclaimfile_list.Rows(m).FindControl("hid_cl_filepath"), HtmlInputHidden).Value
                     rw4("IQC_SLNO") = CType(gridclaimfile_list.Rows(m).FindControl("hidIqcSlno_cl"), HtmlInputHidden).Value
@@ -1296,7 +1296,7 @@ Partial Public Class NS_DischargeRequest
                 table_1.Columns.Add("IDN_SEQUENCE")
 
                 For mc = 0 To (gridclaimfile_list.Rows.Count - 1)
-                    If CStr(CType(gridclaimfile_list.Rows(mc).FindControl("hidIqcSlno_cl"), HtmlInputHidden).Value) <> "" Then
+                    If CType(gridclaimfile_list.Rows(mc).FindControl("hidIqcSlno_cl"), HtmlInputHidden).Value <> "" Then
 
                         Dim rw3 As DataRow = table_1.NewRow()
                         rw3("SlNo") = gridclaimfile_list.Rows(mc).Cells(0).Text
@@ -1391,10 +1391,10 @@ Partial Public Class NS_DischargeRequest
             Me.ViewState("items") = ""
 
             For m = 0 To (gridclaimfile_list.Rows.Count - 1)
-                If CStr(CType(gridclaimfile_list.Rows(m).FindControl("hidIqcSlno_cl"), HtmlInputHidden).Value) <> "" Then
+                If CType(gridclaimfile_list.Rows(m).FindControl("hidIqcSlno_cl"), HtmlInputHidden).Value <> "" Then
 
                     dr1 = dv1.NewRow()
-                    dr1("SlNo") = Val(mc)
+                    dr1("SlNo") = mc
                     dr1("sfpath") = CType(gridclaimfile_list.Rows(m).FindControl("txt_cl_filename"), HtmlInputText).Value
                     dr1("sfilepath") = CType(gridclaimfile_list.Rows(m).FindControl("hid_cl_filepath"), HtmlInputHidden).Value
                     dr1("IQC_SLNO") = CType(gridclaimfile_list.Rows(m).FindControl("hidIqcSlno_cl"), HtmlInputHidden).Value
