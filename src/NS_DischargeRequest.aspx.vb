@@ -685,16 +685,16 @@ Partial Public Class NS_DischargeRequest
             Dim m As Integer = 0
 
             If IsDBNull(dtPreReq.Rows(0)("filepath")) = False Then
-                Dim vt1, dv3 As DataTable
+                Dim requestFiles, dv3 As DataTable
                 Dim dr3 As DataRow
                 dv3 = New DataTable
-                vt1 = New DataTable
+                requestFiles = New DataTable
 
-                vt1.Columns.Add("SlNo")
-                vt1.Columns.Add("sfpath")
-                vt1.Columns.Add("sfilepath")
-                vt1.Columns.Add("IQC_SLNO")
-                vt1.Columns.Add("IDN_SEQUENCE")
+                requestFiles.Columns.Add("SlNo")
+                requestFiles.Columns.Add("sfpath")
+                requestFiles.Columns.Add("sfilepath")
+                requestFiles.Columns.Add("IQC_SLNO")
+                requestFiles.Columns.Add("IDN_SEQUENCE")
                 If IsDBNull(dtPreReq.Rows(0)("filepath")) = False Then
                     _a_claim.HRef = Weblink + "/" + patientFileFolder + hdn_patientno.Value + "/" + hidFolderName.Value.Trim() + "/" & dtPreReq.Rows(0)("sfilepath")
 
@@ -708,7 +708,7 @@ Partial Public Class NS_DischargeRequest
                     If dv3.Rows.Count > 0 Then
                         For m = 0 To dv3.Rows.Count - 1
                             newpart = m + 1
-                            dr3 = vt1.NewRow()
+                            dr3 = requestFiles.NewRow()
                             dr3("SlNo") = newpart
                             dr3("sfpath") = dv3.Rows(m)("filepath").ToString
                             dr3("sfilepath") = Weblink + "/" + patientFileFolder + hdn_patientno.Value + "/" + hidFolderName.Value.Trim() + "/" & dv3.Rows(m)("filepath")
@@ -716,9 +716,9 @@ Partial Public Class NS_DischargeRequest
                             dr3("IDN_SEQUENCE") = dv3.Rows(m)("IDN_SEQUENCE").ToString
 
                             dr3.EndEdit()
-                            vt1.Rows.Add(dr3)
+                            requestFiles.Rows.Add(dr3)
                         Next
-                        grdfilelist.DataSource = vt1
+                        grdfilelist.DataSource = requestFiles
                         grdfilelist.DataBind()
 
                         ''check multiple files
@@ -736,15 +736,15 @@ Partial Public Class NS_DischargeRequest
 
                     ElseIf IsDBNull(dtPreReq.Rows(0)("sfilepath")) = False Then
 
-                        dr3 = vt1.NewRow()
+                        dr3 = requestFiles.NewRow()
                         dr3("SlNo") = 1
                         dr3("sfpath") = dtPreReq.Rows(0)("sfilepath").ToString
                         dr3("sfilepath") = Weblink + "/" + patientFileFolder + hdn_patientno.Value + "/" + hidFolderName.Value.Trim() + "/" & dtPreReq.Rows(0)("sfilepath")
                         dr3("IQC_SLNO") = hdnSlno.Value
                         dr3("IDN_SEQUENCE") = 1
                         dr3.EndEdit()
-                        vt1.Rows.Add(dr3)
-                        grdfilelist.DataSource = vt1
+                        requestFiles.Rows.Add(dr3)
+                        grdfilelist.DataSource = requestFiles
                         grdfilelist.DataBind()
                         div_attach1.Visible = True
                         _a_claim.Visible = True
