@@ -1421,7 +1421,6 @@ Partial Public Class NS_DischargeRequest
             Dim n As Integer
             hidApprovalEdit.Value = "N"
 
-
             dt = menuBl.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "IN", "S", "")
             If dt.Rows.Count > 0 Then
                 For n = 0 To dt.Rows.Count - 1
